@@ -95,17 +95,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub AddSubStampsNumberedStartAndEndTimes()
+    Public Sub AddSubStampsNumberedTimesOfPlayingOnly()
         StartVideo()
         Click(form, "Button3")
         Click(form, "Button3")
         Assert.Matches("^\n1\n00:00:00,\d\d\d --> 00:00:00,\d\d\d\n\n$", Subtitles.Text)
         Assert.Equal(WMPLib.WMPPlayState.wmppsPaused, State)
+        Dim ended = LastTime()
 
+        Threading.Thread.Sleep(1500)
         Click(form, "Button3")
         Assert.Equal(WMPLib.WMPPlayState.wmppsPlaying, State)
         Click(form, "Button3")
         Assert.Matches("\n\n\n2\n00:00:00,\d\d\d --> $", Subtitles.Text)
+        Assert.InRange(LastTime(), ended, ended + TimeSpan.FromMilliseconds(500))
     End Sub
 
     <Fact>
@@ -113,19 +116,6 @@ Public Class Form1Tests
         form = ShowForm()
         Assert.Equal("There is no running process", Answer(Sub() Click(form, "Button3"), "OK"))
         Assert.Equal("", Subtitles.Text)
-    End Sub
-
-    <Fact>
-    Public Sub AddSubCountsPlayingTimeOnly()
-        StartVideo()
-        Threading.Thread.Sleep(300)
-        Click(form, "Button3")
-        Click(form, "Button3")
-        Dim ended = LastTime()
-        Threading.Thread.Sleep(1500)
-        Click(form, "Button3")
-        Click(form, "Button3")
-        Assert.InRange(LastTime(), ended, ended + TimeSpan.FromMilliseconds(500))
     End Sub
 
     <Fact>
