@@ -57,15 +57,15 @@ Namespace AxWMPLib
             End Set
         End Property
 
-        Public Sub play() Implements WMPLib.IWMPControls.play
+        Private Sub play() Implements WMPLib.IWMPControls.play
             SetState(WMPLib.WMPPlayState.wmppsPlaying)
         End Sub
 
-        Public Sub pause() Implements WMPLib.IWMPControls.pause
+        Private Sub pause() Implements WMPLib.IWMPControls.pause
             SetState(WMPLib.WMPPlayState.wmppsPaused)
         End Sub
 
-        Public Sub [stop]() Implements WMPLib.IWMPControls.stop
+        Private Sub [stop]() Implements WMPLib.IWMPControls.stop
             SetState(WMPLib.WMPPlayState.wmppsStopped)
         End Sub
 
