@@ -3,7 +3,6 @@
 ' raises PlayStateChange on each change, and decodes and draws no video.
 Namespace WMPLib
     Public Enum WMPPlayState
-        wmppsUndefined = 0
         wmppsStopped = 1
         wmppsPaused = 2
         wmppsPlaying = 3
