@@ -155,9 +155,7 @@ Public Class Form1Tests
         Assert.Equal("Jordan Lee", Answer(Sub() ClickMenu(form, "HakkındaToolStripMenuItem", "HazırlayanToolStripMenuItem"), "OK"))
     End Sub
 
-    ' Mono 6.8, Debian's, never runs the xdg-open it finds for a URL: its shell execute keeps the
-    ' failure of its first try (the URL as a program) and gives up. Run this where Mono is mended.
-    <Fact(Skip:="Mono 6.8 does not hand a URL to xdg-open")>
+    <Fact>
     Public Sub HomeHandsTheHomePageToTheBrowser()
         Dim opened = Path.Combine(folder, "opened")
         File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & opened & vbLf)
@@ -176,7 +174,7 @@ Public Class Form1Tests
     ' item is picked there with the mouse.
     <Fact>
     Public Sub ExitEndsTheProgram()
-        Using program = Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VideoSub.exe") & """")
+        Using program = Diagnostics.Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VideoSub.exe") & """")
             Try
                 Dim window = Run("xdotool", "search --sync --onlyvisible --pid " & program.Id & " --name ""Video Subtitle Creator""").Split(CChar(vbLf))(0)
                 Run("xdotool", "mousemove --window " & window & " 30 12 click 1 sleep 1 mousemove --window " & window & " 30 40 click 1")
