@@ -38,6 +38,11 @@ Public Class Form1
 
     Private Sub Player_PlayStateChange(sender As Object, e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles Player.PlayStateChange
         If Player.playState <> WMPLib.WMPPlayState.wmppsPlaying Then
+            ' A pause, from Add Sub or the player's own controls, banks the playback so far.
+            If Player.playState = WMPLib.WMPPlayState.wmppsPaused Then
+                gecen = gecen + DateTime.Now.Ticks - s
+                s = DateTime.Now.Ticks
+            End If
         Else
             PictureBox1.Visible = False
             ' The clock restarts every time playback enters the playing state, including a resume
@@ -86,8 +91,10 @@ Public Class Form1
             RichTextBox1.AppendText(tarih.ToString("HH:mm:ss,fff") & Environment.NewLine)
             Player.Ctlcontrols.pause()
             ' This takes a fresh Now rather than startTime, so the banked time slightly exceeds
-            ' the end time just written.
+            ' the end time just written. The pause has banked it already unless its event comes
+            ' later, so the clock restarts here too and the time is not banked twice.
             gecen = gecen + Date.Now.Ticks - s
+            s = Date.Now.Ticks
             ilk = 0
             RichTextBox1.AppendText("" & Environment.NewLine)
             Exit Sub

@@ -109,6 +109,14 @@ Public Class Form1Tests
         Click(form, "Button3")
         Assert.Matches("\n\n\n2\n00:00:00,\d\d\d --> $", Subtitles.Text)
         Assert.InRange(LastTime(), ended, ended + TimeSpan.FromMilliseconds(500))
+
+        ' A pause and resume from the player's own controls keeps the time played before it.
+        Dim started = LastTime()
+        Threading.Thread.Sleep(1000)
+        Find(Of AxWMPLib.AxWindowsMediaPlayer)(form, "Player").Ctlcontrols.pause()
+        Find(Of AxWMPLib.AxWindowsMediaPlayer)(form, "Player").Ctlcontrols.play()
+        Click(form, "Button3")
+        Assert.InRange(LastTime(), started + TimeSpan.FromMilliseconds(1000), started + TimeSpan.FromMilliseconds(1500))
     End Sub
 
     <Fact>
