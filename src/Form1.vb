@@ -46,8 +46,9 @@ Public Class Form1
         Else
             PictureBox1.Visible = False
             ' The clock restarts every time playback enters the playing state, including a resume
-            ' started from the player's own controls.
+            ' started from the player's own controls, after which Add Sub marks the next start.
             s = DateTime.Now.Ticks
+            If ilk = 0 Then ilk = 1
         End If
 
     End Sub
