@@ -23,6 +23,7 @@ Public Class Form1
         Dim progexe As String = LCase(System.IO.Path.GetFileName(Application.ExecutablePath))
         Dim MainKeyWrite As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION")
         Dim MainKeyTest As Object = MainKeyWrite.GetValue(progexe)
+        MainKeyWrite.Close()
         ' This only writes when no value exists for this executable, so a value already set is
         ' kept.
         If MainKeyTest Is Nothing Then
