@@ -113,8 +113,9 @@ Public Class Form1Tests
         ' A pause and resume from the player's own controls keeps the time played before it.
         Dim started = LastTime()
         Threading.Thread.Sleep(1000)
-        Find(Of AxWMPLib.AxWindowsMediaPlayer)(form, "Player").Ctlcontrols.pause()
-        Find(Of AxWMPLib.AxWindowsMediaPlayer)(form, "Player").Ctlcontrols.play()
+        Dim controls = Find(Of AxWMPLib.AxWindowsMediaPlayer)(form, "Player").Ctlcontrols
+        controls.pause()
+        controls.play()
         Click(form, "Button3")
         Assert.InRange(LastTime(), started + TimeSpan.FromMilliseconds(1000), started + TimeSpan.FromMilliseconds(1500))
     End Sub
