@@ -3,10 +3,10 @@ Imports System.Text
 Imports Microsoft.Win32
 Public Class Form1
 
-    Private s As Long
+    Private playStart As Long
     Private ilk As Integer = 1
     Private ilk2 As Boolean = False
-    Private i As Integer
+    Private subtitleIndex As Integer
     Private gecen As Long
     Public Sub New()
 
@@ -41,14 +41,14 @@ Public Class Form1
         If Player.playState <> WMPLib.WMPPlayState.wmppsPlaying Then
             ' A pause, from Add Sub or the player's own controls, banks the playback so far.
             If Player.playState = WMPLib.WMPPlayState.wmppsPaused Then
-                gecen = gecen + DateTime.Now.Ticks - s
-                s = DateTime.Now.Ticks
+                gecen = gecen + DateTime.Now.Ticks - playStart
+                playStart = DateTime.Now.Ticks
             End If
         Else
             PictureBox1.Visible = False
             ' The clock restarts every time playback enters the playing state, including a resume
             ' started from the player's own controls, after which Add Sub marks the next start.
-            s = DateTime.Now.Ticks
+            playStart = DateTime.Now.Ticks
             If ilk = 0 Then ilk = 1
         End If
 
@@ -62,7 +62,7 @@ Public Class Form1
             Exit Sub
         End If
         Dim startTime As DateTime
-        Dim jun As Long
+        Dim subtitleTicks As Long
         Dim tarih As DateTime
        
         startTime = DateTime.Now()
@@ -70,7 +70,7 @@ Public Class Form1
         ' segments, in 100 ns ticks. Example: 50,000,000 ticks earlier plus 2.5 s now gives
         ' 75,000,000 ticks, which formats as 00:00:07,500. The format has no days, so time wraps
         ' after 24 hours.
-        jun = startTime.Ticks - s + gecen
+        subtitleTicks = startTime.Ticks - playStart + gecen
 
 
         ' State: 0 resumes paused playback, 1 writes the index and start time, and 2 writes the
@@ -80,23 +80,23 @@ Public Class Form1
             ilk = 1
             Exit Sub
         ElseIf ilk = 1 Then
-            i = i + 1
-            Dim tarih2 As DateTime = New DateTime(jun)
+            subtitleIndex = subtitleIndex + 1
+            Dim tarih2 As DateTime = New DateTime(subtitleTicks)
             RichTextBox1.AppendText("" & Environment.NewLine)
-            RichTextBox1.AppendText(i & Environment.NewLine)
+            RichTextBox1.AppendText(subtitleIndex & Environment.NewLine)
             RichTextBox1.AppendText(tarih2.ToString("HH:mm:ss,fff") & " --> ")
             ilk = 2
             Exit Sub
 
         ElseIf ilk = 2 Then
-            tarih = New DateTime(jun)
+            tarih = New DateTime(subtitleTicks)
             RichTextBox1.AppendText(tarih.ToString("HH:mm:ss,fff") & Environment.NewLine)
             Player.Ctlcontrols.pause()
             ' This takes a fresh Now rather than startTime, so the banked time slightly exceeds
             ' the end time just written. The pause has banked it already unless its event comes
             ' later, so the clock restarts here too and the time is not banked twice.
-            gecen = gecen + Date.Now.Ticks - s
-            s = Date.Now.Ticks
+            gecen = gecen + Date.Now.Ticks - playStart
+            playStart = Date.Now.Ticks
             ilk = 0
             RichTextBox1.AppendText("" & Environment.NewLine)
             Exit Sub
@@ -121,7 +121,7 @@ Public Class Form1
         ' banked time.
         RichTextBox1.Text = ""
         gecen = 0
-        i = 0
+        subtitleIndex = 0
         ilk = 1
         Player.URL = TextBox1.Text
 
