@@ -63,7 +63,6 @@ Public Class Form1
         End If
         Dim startTime As DateTime
         Dim subtitleTicks As Long
-        Dim tarih As DateTime
        
         startTime = DateTime.Now()
         ' Subtitle time is the playback since the last play began plus the playback from earlier
@@ -81,16 +80,14 @@ Public Class Form1
             Exit Sub
         ElseIf ilk = 1 Then
             subtitleIndex = subtitleIndex + 1
-            Dim tarih2 As DateTime = New DateTime(subtitleTicks)
             RichTextBox1.AppendText("" & Environment.NewLine)
             RichTextBox1.AppendText(subtitleIndex & Environment.NewLine)
-            RichTextBox1.AppendText(tarih2.ToString("HH:mm:ss,fff") & " --> ")
+            RichTextBox1.AppendText(New DateTime(subtitleTicks).ToString("HH:mm:ss,fff") & " --> ")
             ilk = 2
             Exit Sub
 
         ElseIf ilk = 2 Then
-            tarih = New DateTime(subtitleTicks)
-            RichTextBox1.AppendText(tarih.ToString("HH:mm:ss,fff") & Environment.NewLine)
+            RichTextBox1.AppendText(New DateTime(subtitleTicks).ToString("HH:mm:ss,fff") & Environment.NewLine)
             Player.Ctlcontrols.pause()
             ' This takes a fresh Now rather than startTime, so the banked time slightly exceeds
             ' the end time just written. The pause has banked it already unless its event comes
