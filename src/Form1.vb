@@ -80,7 +80,7 @@ Public Class Form1
             Exit Sub
         ElseIf ilk = 1 Then
             subtitleIndex = subtitleIndex + 1
-            RichTextBox1.AppendText("" & Environment.NewLine)
+            RichTextBox1.AppendText(Environment.NewLine)
             RichTextBox1.AppendText(subtitleIndex & Environment.NewLine)
             RichTextBox1.AppendText(New DateTime(subtitleTicks).ToString("HH:mm:ss,fff") & " --> ")
             ilk = 2
@@ -95,7 +95,7 @@ Public Class Form1
             gecen = gecen + Date.Now.Ticks - playStart
             playStart = Date.Now.Ticks
             ilk = 0
-            RichTextBox1.AppendText("" & Environment.NewLine)
+            RichTextBox1.AppendText(Environment.NewLine)
             Exit Sub
 
         End If
@@ -177,7 +177,7 @@ Public Class Form1
         sr = New StreamWriter(fs, Encoding.GetEncoding(28599))
         For Each s As String In RichTextBox1.Lines()
             ' RichTextBox separates lines with LF only, so CRLF is added to every line here.
-            sr.Write(s + Chr(13) + Chr(10))
+            sr.Write(s + vbCrLf)
         Next
         sr.Close()
     End Sub
