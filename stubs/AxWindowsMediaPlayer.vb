@@ -17,18 +17,11 @@ End Namespace
 
 Namespace AxWMPLib
     Public Class _WMPOCXEvents_PlayStateChangeEvent
-        Public newState As Integer
-
-        Public Sub New(newState As Integer)
-            Me.newState = newState
-        End Sub
     End Class
 
     Public Class AxWindowsMediaPlayer
         Inherits Control
         Implements ISupportInitialize, WMPLib.IWMPControls
-
-        Private _url As String = ""
 
         Public Event PlayStateChange(sender As Object, e As _WMPOCXEvents_PlayStateChangeEvent)
 
@@ -43,12 +36,8 @@ Namespace AxWMPLib
         End Property
 
         ' As the real control does with autoStart on, a new URL that names a file starts playing.
-        Public Property URL As String
-            Get
-                Return _url
-            End Get
+        Public WriteOnly Property URL As String
             Set(value As String)
-                _url = value
                 If IO.File.Exists(value) Then
                     [stop]()
                     play()
@@ -71,7 +60,7 @@ Namespace AxWMPLib
         Private Sub SetState(state As WMPLib.WMPPlayState)
             If _playState = state Then Return
             _playState = state
-            RaiseEvent PlayStateChange(Me, New _WMPOCXEvents_PlayStateChangeEvent(state))
+            RaiseEvent PlayStateChange(Me, New _WMPOCXEvents_PlayStateChangeEvent())
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
